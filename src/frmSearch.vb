@@ -154,7 +154,7 @@ Public Class frmSearch
             PathTemplate = String.Format("{0}\template-kwitansi.xlsx", Environment.CurrentDirectory)
             ' Exports default to a "pcsreport" folder that sits beside the startup folder, under
             ' its parent. It is created on first use.
-            Dim fname As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\")) + "\pcsreport\"
+            Dim fname As String = Directory.GetParent(Application.StartupPath).FullName + "\pcsreport\"
             If Not Directory.Exists(fname) Then
                 Directory.CreateDirectory(fname)
             End If
