@@ -1,20 +1,19 @@
 Imports ClosedXML.Excel
 
 Public Class ExportTests
-    Implements IDisposable
+    Inherits ProgramTest
 
     Private ReadOnly folder As String = Path.Combine(Directory.GetParent(Application.StartupPath).FullName, "pcsreport")
     Private ReadOnly saved As String = Path.Combine(folder, "t-export.xlsx")
     Private ReadOnly excelsBefore As Integer = Process.GetProcessesByName("sleep").Length
 
     Public Sub New()
-        ResetData()
         DefaultCurrency = ""
         If File.Exists(saved) Then File.Delete(saved)
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         If File.Exists(saved) Then File.Delete(saved)
     End Sub
 

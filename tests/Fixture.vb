@@ -57,6 +57,19 @@ Friend Module Fixture
     End Function
 End Module
 
+''' <summary>Each test starts from the fixture's data and ends with the program's windows closed.</summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Public Sub New()
+        ResetData()
+    End Sub
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+End Class
+
 ''' <summary>
 ''' Answers the modal windows the program opens while it is alive: each message box's text is kept
 ''' and the box closed; a save dialog gets SaveAs typed as its file name and is saved.

@@ -1,15 +1,7 @@
 Imports AppProject = AC17RcptRpt.My.MyProject
 
 Public Class PreviewTests
-    Implements IDisposable
-
-    Public Sub New()
-        ResetData()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ProgramTest
 
     Private Shared Function PrintedCounts() As String
         Return String.Join(" ", Query("SELECT ReceiptNo, PrintedCount, PrintedBy FROM ACT_Receipt ORDER BY ReceiptNo").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "=" & r(1).ToString & r(2).ToString))

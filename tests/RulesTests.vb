@@ -1,7 +1,5 @@
 Public Class RulesTests
-    Public Sub New()
-        ResetData()
-    End Sub
+    Inherits ProgramTest
 
     Private Shared Function Receipts(ByVal customer As Object, ByVal dateFrom As String, ByVal dateTo As String, ByVal noFrom As String, ByVal noTo As String) As String
         Return String.Join(" ", ac117.GetPrinted(customer, dateFrom, dateTo, noFrom, noTo).Rows.Cast(Of DataRow).Select(Function(r) r("ReceiptNo")))

@@ -1,13 +1,5 @@
 Public Class SearchTests
-    Implements IDisposable
-
-    Public Sub New()
-        ResetData()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ProgramTest
 
     <Fact>
     Public Sub OpeningTheCustomerListReloadsItAndKeepsTheChosenCustomer()
