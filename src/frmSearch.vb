@@ -64,6 +64,7 @@ Public Class frmSearch
 
     Private Sub cmbCustomer_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbCustomer.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.SuppressKeyPress = True
             If validateComboBox(cmbCustomer, "Customer", "Customer") Then
                 mtRcptDateFrom.Select()
             End If

@@ -43,13 +43,21 @@ Friend Module Fixture
         End Using
     End Sub
 
-    ''' <summary>Raises a control's event as a key press or a mouse action would, e.g. Raise(box, "OnKeyDown", args).</summary>
-    Public Sub Raise(ByVal ctl As Control, ByVal method As String, ByVal args As EventArgs)
+    ''' <summary>Raises a control's event as a key press or a mouse action would, e.g. Raise(box, "OnDropDown", args).</summary>
+    Public Sub Raise(ByVal ctl As Control, ByVal method As String, ByVal args As Object)
         ctl.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {args})
     End Sub
 
+    ''' <summary>
+    ''' Enter typed into the focused box: the key down (after the window's own pre-processing), its
+    ''' character and the key up, the messages Mono's loop hands a control for a real key press.
+    ''' </summary>
     Public Sub PressEnter(ByVal ctl As Control)
-        Raise(ctl, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        ctl.Focus()
+        For Each msg As Integer In {&H100, &H102, &H101} ' WM_KEYDOWN, WM_CHAR, WM_KEYUP
+            Dim m As Message = Message.Create(ctl.Handle, msg, New IntPtr(Keys.Enter), IntPtr.Zero)
+            If msg <> &H100 OrElse Not ctl.PreProcessMessage(m) Then Raise(ctl, "WndProc", m)
+        Next
     End Sub
 
     Public Function Query(ByVal sql As String) As DataTable

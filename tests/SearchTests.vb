@@ -31,7 +31,7 @@ Public Class SearchTests
     Public Sub DateAndReceiptNumberFieldsCheckAndFillEachOther()
         Dim form As frmSearch = OpenSearch()
         Using dialogs As New Dialogs()
-            For Each typed As String In {"", "15/11/2026", "31/02/2026"}
+            For Each typed As String In {"", "31/02/2026", "15/11/2026"}
                 form.mtRcptDateTo.Text = typed
                 PressEnter(form.mtRcptDateTo)
                 Application.DoEvents()
