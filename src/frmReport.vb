@@ -38,6 +38,14 @@ Public Class frmReport
         End If
     End Sub
 
+    Private Sub frmReport_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The report loaded for this preview is closed and released with the form.
+        If TypeOf CRViewer.ReportSource Is ReportDocument Then
+            CType(CRViewer.ReportSource, ReportDocument).Close()
+            CType(CRViewer.ReportSource, ReportDocument).Dispose()
+        End If
+    End Sub
+
     Private Sub KwtStandar()
         Dim strReport As String, strTemp As String
         strReport = Application.StartupPath & "\Reports\kwt-std.rpt"

@@ -232,7 +232,7 @@ Public Class frmSearch
                         If Not IsDBNull(tblExp.Rows(i)("ReceiptDate")) Then
                             ' ReceiptDate must arrive as a dd/MM/yyyy string. Any other shape
                             ' throws here, and the outer Catch ends the export.
-                            Dim od_dodate As DateTime = DateTime.ParseExact(tblExp.Rows(i)("ReceiptDate"), "dd/MM/yyyy", CultureInfo.CurrentCulture)
+                            Dim od_dodate As DateTime = DateTime.ParseExact(tblExp.Rows(i)("ReceiptDate"), "dd/MM/yyyy", CultureInfo.InvariantCulture)
                             xlWS.Cells(row, 2) = od_dodate.ToString("dd/MM/yyyy")
                         End If
 
@@ -257,7 +257,7 @@ Public Class frmSearch
 
                         xlWS.Columns(10).NumberFormat = "@"
                         If Not IsDBNull(tblExp.Rows(i)("InvoiceDate")) Then
-                            Dim od_invoicedate As DateTime = DateTime.ParseExact(tblExp.Rows(i)("InvoiceDate"), "dd/MM/yyyy", CultureInfo.CurrentCulture)
+                            Dim od_invoicedate As DateTime = DateTime.ParseExact(tblExp.Rows(i)("InvoiceDate"), "dd/MM/yyyy", CultureInfo.InvariantCulture)
                             xlWS.Cells(row, 10) = od_invoicedate.ToString("dd/MM/yyyy")
                         End If
 
@@ -271,7 +271,7 @@ Public Class frmSearch
 
                         xlWS.Columns(18).NumberFormat = "@"
                         If Not IsDBNull(tblExp.Rows(i)("DODate")) Then
-                            Dim od_dodate As DateTime = DateTime.ParseExact(tblExp.Rows(i)("DODate"), "dd/MM/yyyy", CultureInfo.CurrentCulture)
+                            Dim od_dodate As DateTime = DateTime.ParseExact(tblExp.Rows(i)("DODate"), "dd/MM/yyyy", CultureInfo.InvariantCulture)
                             xlWS.Cells(row, 18) = od_dodate.ToString("dd/MM/yyyy")
                         End If
 
@@ -363,6 +363,11 @@ Public Class frmSearch
 
                     ShowMessageBox("EXPORTED", "", path)
                     Process.Start(path)
+                Else
+                    ' A cancelled save ends the Excel started for it, as the export does.
+                    app.Quit()
+                    GetWindowThreadProcessId(hWnd, pidExcel)
+                    Process.GetProcessById(pidExcel).Kill()
                 End If
 
             Catch ex As Exception
@@ -436,13 +441,13 @@ Public Class frmSearch
         ' the mask and the ParseExact format below.
         mtRcptDateFrom.Text = dtRcptDateFrom.Value.ToString("dd'/'MM'/'yyyy")
 
-        ' A To date that is earlier than the new From date is cleared. An empty To date is left
-        ' alone.
+        ' A To date that is earlier than the new From date is cleared. An empty or partly typed
+        ' To date is left alone.
         If mtRcptDateTo.Text.Trim <> "/  /" Then
             Dim dateFrom As DateTime = DateTime.ParseExact(mtRcptDateFrom.Text.Trim, "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
-            Dim dateTo As DateTime = DateTime.ParseExact(mtRcptDateTo.Text.Trim, "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture)
+            Dim dateTo As DateTime
 
-            If dateTo < dateFrom Then
+            If DateTime.TryParseExact(mtRcptDateTo.Text.Trim, "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture, DateTimeStyles.None, dateTo) AndAlso dateTo < dateFrom Then
                 mtRcptDateTo.Clear()
             End If
         End If

@@ -44,10 +44,11 @@ Public Class ExportTests
     End Sub
 
     <Fact>
-    Public Sub ExportWithoutMatchesShowsNotFoundAndWritesNothing()
+    Public Sub ExportCancelledOrWithoutMatchesWritesNothingAndLeavesNoExcel()
         Dim form As frmSearch = OpenSearch()
-        form.txtReceiptNoFrom.Text = "R9999"
         Using dialogs As New Dialogs()
+            form.btnExport.PerformClick()
+            form.txtReceiptNoFrom.Text = "R9999"
             form.btnExport.PerformClick()
             Assert.Equal({"Data not found."}, dialogs.Messages)
         End Using

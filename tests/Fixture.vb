@@ -80,7 +80,8 @@ End Class
 
 ''' <summary>
 ''' Answers the modal windows the program opens while it is alive: each message box's text is kept
-''' and the box closed; a save dialog gets SaveAs typed as its file name and is saved.
+''' and the box closed; a save dialog gets SaveAs typed as its file name and is saved, or is
+''' cancelled when SaveAs is not set.
 ''' </summary>
 Friend Class Dialogs
     Implements IDisposable
@@ -101,7 +102,7 @@ Friend Class Dialogs
                     Dim fileName As ComboBox = controls.OfType(Of ComboBox).First(Function(c) c.Text.StartsWith("AC17RcptRpt"))
                     OfferedName = fileName.Text
                     fileName.Text = SaveAs
-                    controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                    controls.OfType(Of Button).First(Function(b) b.Text = If(SaveAs Is Nothing, "Cancel", "Save")).PerformClick()
             End Select
         Next
     End Sub

@@ -28,6 +28,11 @@ Public Class PreviewTests
         Assert.EndsWith(file, header(0))
         Assert.Equal("ApproverRpt: Siti Rahma", header(1))
         Assert.Equal("R0001=1T01 R0002=3T01 R0003=", PrintedCounts())
+
+        Dim released As Boolean = False
+        AddHandler CType(viewer.ReportSource, ComponentModel.Component).Disposed, Sub() released = True
+        AppProject.Forms.frmReport.Close()
+        Assert.True(released)
     End Sub
 
     <Fact>

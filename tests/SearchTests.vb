@@ -46,8 +46,11 @@ Public Class SearchTests
         Raise(form.txtReceiptNoFrom, "OnValidated", EventArgs.Empty)
         Assert.Equal("R0003", form.txtReceiptNoTo.Text)
 
-        form.mtRcptDateTo.Text = "10/11/2026"
+        form.mtRcptDateTo.Text = "1"
         form.dtRcptDateFrom.Value = #11/5/2026#
+        Raise(form.dtRcptDateFrom, "OnCloseUp", EventArgs.Empty)
+        Assert.StartsWith("1 ", form.mtRcptDateTo.Text)
+        form.mtRcptDateTo.Text = "10/11/2026"
         Raise(form.dtRcptDateFrom, "OnCloseUp", EventArgs.Empty)
         Assert.Equal("10/11/2026", form.mtRcptDateTo.Text)
         form.dtRcptDateFrom.Value = #11/15/2026#

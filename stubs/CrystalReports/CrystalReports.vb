@@ -3,6 +3,8 @@
 ' given instead of drawing the .rpt layout, which is not read.
 Namespace CrystalReports.Engine
     Public Class ReportDocument
+        Inherits ComponentModel.Component
+
         Friend FileName As String
         Friend Data As DataSet
         Friend ReadOnly Parameters As New Dictionary(Of String, Object)
@@ -17,6 +19,13 @@ Namespace CrystalReports.Engine
 
         Public Sub SetParameterValue(ByVal name As String, ByVal val As Object)
             Parameters(name) = val
+        End Sub
+
+        ''' <summary>Lets go of the layout, its data and its parameter values.</summary>
+        Public Sub Close()
+            FileName = Nothing
+            Data = Nothing
+            Parameters.Clear()
         End Sub
     End Class
 
