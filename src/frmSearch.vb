@@ -211,10 +211,10 @@ Public Class frmSearch
 
                         Dim dono As String = tblExp.Rows(i)("DONo").ToString()
                         Dim dcno As String = GetDCNoByDONo(dono)
-                        Dim currnecycode As String = tblExp.Rows(i)("CurrencyCode").ToString()
+                        Dim currencycode As String = tblExp.Rows(i)("CurrencyCode").ToString()
                         Dim productno As String = tblExp.Rows(i)("ProductNo").ToString()
 
-                        Dim unitprice As Decimal = GetUnitPriceInvoice(dcno, dono, currnecycode, productno)
+                        Dim unitprice As Decimal = GetUnitPriceInvoice(dcno, dono, currencycode, productno)
 
                         Dim amountperpack As Decimal = Decimal.Zero
                         Dim taxamountperpack As Decimal = Decimal.Zero
@@ -232,8 +232,8 @@ Public Class frmSearch
                         If Not IsDBNull(tblExp.Rows(i)("ReceiptDate")) Then
                             ' ReceiptDate must arrive as a dd/MM/yyyy string. Any other shape
                             ' throws here, and the outer Catch ends the export.
-                            Dim od_dodate As DateTime = DateTime.ParseExact(tblExp.Rows(i)("ReceiptDate"), "dd/MM/yyyy", CultureInfo.InvariantCulture)
-                            xlWS.Cells(row, 2) = od_dodate.ToString("dd/MM/yyyy")
+                            Dim od_receiptdate As DateTime = DateTime.ParseExact(tblExp.Rows(i)("ReceiptDate"), "dd/MM/yyyy", CultureInfo.InvariantCulture)
+                            xlWS.Cells(row, 2) = od_receiptdate.ToString("dd/MM/yyyy")
                         End If
 
                         xlWS.Cells(row, 3) = tblExp.Rows(i)("LocationCode") + " - " + tblExp.Rows(i)("LocationName")
@@ -325,20 +325,20 @@ Public Class frmSearch
                     xlWS.Cells(6, 2) = dateFromString
                     xlWS.Cells(6, 4) = dateToString
 
-                    Dim invoiceNoFromString, invoiceNoToString As String
-                    invoiceNoFromString = ""
-                    invoiceNoToString = ""
+                    Dim receiptNoFromString, receiptNoToString As String
+                    receiptNoFromString = ""
+                    receiptNoToString = ""
 
                     If txtReceiptNoFrom.Text.Trim <> "" Then
-                        invoiceNoFromString = txtReceiptNoFrom.Text.Trim
+                        receiptNoFromString = txtReceiptNoFrom.Text.Trim
                     End If
 
                     If txtReceiptNoTo.Text.Trim <> "" Then
-                        invoiceNoToString = txtReceiptNoTo.Text.Trim
+                        receiptNoToString = txtReceiptNoTo.Text.Trim
                     End If
 
-                    xlWS.Cells(7, 2) = invoiceNoFromString
-                    xlWS.Cells(7, 4) = invoiceNoToString
+                    xlWS.Cells(7, 2) = receiptNoFromString
+                    xlWS.Cells(7, 4) = receiptNoToString
                     ' These cells hold the user and the export time. The time is stored as text so
                     ' it keeps the dd/MM/yyyy HH:mm form.
                     xlWS.Cells(1, 32) = strUserLogin.Trim
