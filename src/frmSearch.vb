@@ -19,7 +19,7 @@ Public Class frmSearch
     Private Sub frmSearch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' One log row per user and program: it is inserted the first time and updated on every
         ' later start.
-        If Not mst.checkExistSysLogUSerDetail(strUserLogin.Trim, Assembly.GetExecutingAssembly.GetName.Name) Then
+        If Not mst.checkExistSysLogUserDetail(strUserLogin.Trim, Assembly.GetExecutingAssembly.GetName.Name) Then
             mst.insertLogUserDetail(strUserLogin.Trim, Assembly.GetExecutingAssembly.GetName.Name)
         Else
             mst.updateLogUserDetail(strUserLogin.Trim, Assembly.GetExecutingAssembly.GetName.Name)

@@ -1,6 +1,6 @@
 ''' <summary>Master data and the per-user-and-program session log.</summary>
 Public Class mst
-    Public Shared Function checkExistSysLogUSerDetail(ByVal userID As String, ByVal programID As String) As Boolean
+    Public Shared Function checkExistSysLogUserDetail(ByVal userID As String, ByVal programID As String) As Boolean
         Return DAL.GetDataTable("SELECT UserID FROM SYS_LogUserDetail WHERE UserID = @UserID AND ProgramID = @ProgramID", "@UserID", userID, "@ProgramID", programID).Rows.Count > 0
     End Function
 
