@@ -47,9 +47,8 @@ Public Class frmReport
     End Sub
 
     Private Sub KwtStandar()
-        Dim strReport As String, strTemp As String
+        Dim strReport As String
         strReport = Application.StartupPath & "\Reports\kwt-std.rpt"
-        strTemp = Application.StartupPath & "\"
         Dim CrRpt As kwt_std
         CrRpt = New kwt_std
         Dim dst As New DataSet
@@ -91,9 +90,8 @@ Public Class frmReport
     End Sub
 
     Private Sub KwtPO()
-        Dim strReport As String, strTemp As String
+        Dim strReport As String
         strReport = Application.StartupPath & "\Reports\kwt-std-po.rpt"
-        strTemp = Application.StartupPath & "\"
         Dim CrRpt As kwt_std_po
         CrRpt = New kwt_std_po
         Dim dst As New DataSet
@@ -126,9 +124,8 @@ Public Class frmReport
     End Sub
 
     Private Sub KwtSummary()
-        Dim strReport As String, strTemp As String
+        Dim strReport As String
         strReport = Application.StartupPath & "\Reports\kwt-std-summary.rpt"
-        strTemp = Application.StartupPath & "\"
         Dim CrRpt As kwt_std_summary
         CrRpt = New kwt_std_summary
         Dim dst As New DataSet
@@ -160,9 +157,8 @@ Public Class frmReport
     End Sub
 
     Private Sub KwtStandarPpn()
-        Dim strReport As String, strTemp As String
+        Dim strReport As String
         strReport = Application.StartupPath & "\Reports\kwt-std-ppn.rpt"
-        strTemp = Application.StartupPath & "\"
         Dim CrRpt As kwt_std_ppn
         CrRpt = New kwt_std_ppn
         Dim dst As New DataSet
@@ -194,9 +190,8 @@ Public Class frmReport
     End Sub
 
     Private Sub Kwtppndown()
-        Dim strReport As String, strTemp As String
+        Dim strReport As String
         strReport = Application.StartupPath & "\Reports\kwt-std-ppn-down.rpt"
-        strTemp = Application.StartupPath & "\"
         Dim CrRpt As kwt_std_ppn_down
         CrRpt = New kwt_std_ppn_down
         Dim dst As New DataSet

@@ -145,14 +145,10 @@ Public Class frmSearch
 
     Private Sub btnExport_Click(sender As Object, e As EventArgs) Handles btnExport.Click
 
-        Dim tblExp As New DataTable()
-        Dim val As Boolean = False
-        tblExp = ac117.getData(cmbCustomer.SelectedValue, mtRcptDateFrom.Text, mtRcptDateTo.Text, txtReceiptNoFrom.Text, txtReceiptNoTo.Text)
+        Dim tblExp As DataTable = ac117.getData(cmbCustomer.SelectedValue, mtRcptDateFrom.Text, mtRcptDateTo.Text, txtReceiptNoFrom.Text, txtReceiptNoTo.Text)
 
         If tblExp.Rows.Count > 0 Then
-            Dim exportdate As DateTime = DateTime.Now()
-            Dim PathTemplate As String = "template-kwitansi.xlsx"
-            PathTemplate = String.Format("{0}\template-kwitansi.xlsx", Environment.CurrentDirectory)
+            Dim PathTemplate As String = String.Format("{0}\template-kwitansi.xlsx", Environment.CurrentDirectory)
             ' Exports default to a "pcsreport" folder that sits beside the startup folder, under
             ' its parent. It is created on first use.
             Dim fname As String = Directory.GetParent(Application.StartupPath).FullName + "\pcsreport\"
@@ -201,11 +197,9 @@ Public Class frmSearch
                     xlWB = app.Workbooks.Open(PathTemplate)
                     xlWS = xlWB.Worksheets(1)
 
-                    Dim monthstring As String = ""
                     ' Data rows start at row 10. Rows 5 to 7 hold the search criteria, and rows 1
                     ' and 2 of column 32 hold the user and export time.
                     Dim row As Integer = 10
-                    Dim currencycd As String = ""
 
                     For i As Integer = 0 To tblExp.Rows.Count - 1
 
